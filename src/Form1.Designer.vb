@@ -49,6 +49,9 @@ Partial Class Form1
         Me.imgTime = New System.Windows.Forms.TextBox()
         Me.CntimgsTextBox = New System.Windows.Forms.TextBox()
         Me.inntervlTextBox = New System.Windows.Forms.TextBox()
+        Me.slidrTextBox = New System.Windows.Forms.TextBox()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.clozCheckBox1 = New System.Windows.Forms.CheckBox()
         Me.ContextMenuStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -249,6 +252,36 @@ Partial Class Form1
         Me.inntervlTextBox.Text = "7"
         Me.inntervlTextBox.Visible = False
         '
+        'slidrTextBox
+        '
+        Me.slidrTextBox.Location = New System.Drawing.Point(58, 250)
+        Me.slidrTextBox.Name = "slidrTextBox"
+        Me.slidrTextBox.Size = New System.Drawing.Size(51, 20)
+        Me.slidrTextBox.TabIndex = 173
+        Me.slidrTextBox.Text = "60"
+        Me.slidrTextBox.Visible = False
+        '
+        'Button1
+        '
+        Me.Button1.Location = New System.Drawing.Point(151, 250)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(75, 23)
+        Me.Button1.TabIndex = 174
+        Me.Button1.Text = "Button1"
+        Me.Button1.UseVisualStyleBackColor = True
+        Me.Button1.Visible = False
+        '
+        'clozCheckBox1
+        '
+        Me.clozCheckBox1.AutoSize = True
+        Me.clozCheckBox1.Location = New System.Drawing.Point(294, 250)
+        Me.clozCheckBox1.Name = "clozCheckBox1"
+        Me.clozCheckBox1.Size = New System.Drawing.Size(90, 17)
+        Me.clozCheckBox1.TabIndex = 175
+        Me.clozCheckBox1.Text = "clozCheckBox1"
+        Me.clozCheckBox1.UseVisualStyleBackColor = True
+        Me.clozCheckBox1.Visible = False
+        '
         'Form1
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -258,6 +291,9 @@ Partial Class Form1
         Me.ClientSize = New System.Drawing.Size(674, 446)
         Me.ContextMenuStrip = Me.ContextMenuStrip1
         Me.ControlBox = False
+        Me.Controls.Add(Me.clozCheckBox1)
+        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.slidrTextBox)
         Me.Controls.Add(Me.inntervlTextBox)
         Me.Controls.Add(Me.CntimgsTextBox)
         Me.Controls.Add(Me.imgTime)
@@ -308,5 +344,8 @@ Partial Class Form1
     Friend WithEvents imgTime As System.Windows.Forms.TextBox
     Friend WithEvents CntimgsTextBox As System.Windows.Forms.TextBox
     Friend WithEvents inntervlTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents slidrTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents clozCheckBox1 As System.Windows.Forms.CheckBox
 
 End Class

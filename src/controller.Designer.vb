@@ -24,9 +24,12 @@ Partial Class controller
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(controller))
         Me.ColorDialog1 = New System.Windows.Forms.ColorDialog()
+        Me.DimmerButton = New System.Windows.Forms.Button()
+        Me.literButton = New System.Windows.Forms.Button()
         Me.CheckBox1 = New System.Windows.Forms.CheckBox()
         Me.CheckBox2 = New System.Windows.Forms.CheckBox()
         Me.britenessCheckBox = New System.Windows.Forms.CheckBox()
+        Me.autominCheckBox = New System.Windows.Forms.CheckBox()
         Me.imgsCheckBox = New System.Windows.Forms.CheckBox()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.StartToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -42,6 +45,24 @@ Partial Class controller
         'ColorDialog1
         '
         Me.ColorDialog1.SolidColorOnly = True
+        '
+        'DimmerButton
+        '
+        Me.DimmerButton.Location = New System.Drawing.Point(273, 70)
+        Me.DimmerButton.Name = "DimmerButton"
+        Me.DimmerButton.Size = New System.Drawing.Size(72, 23)
+        Me.DimmerButton.TabIndex = 2
+        Me.DimmerButton.Text = "Lighter"
+        Me.DimmerButton.UseVisualStyleBackColor = True
+        '
+        'literButton
+        '
+        Me.literButton.Location = New System.Drawing.Point(362, 70)
+        Me.literButton.Name = "literButton"
+        Me.literButton.Size = New System.Drawing.Size(72, 23)
+        Me.literButton.TabIndex = 3
+        Me.literButton.Text = "Darker"
+        Me.literButton.UseVisualStyleBackColor = True
         '
         'CheckBox1
         '
@@ -78,6 +99,18 @@ Partial Class controller
         Me.britenessCheckBox.TabIndex = 9
         Me.britenessCheckBox.Text = "Save current brightness"
         Me.britenessCheckBox.UseVisualStyleBackColor = True
+        '
+        'autominCheckBox
+        '
+        Me.autominCheckBox.AutoSize = True
+        Me.autominCheckBox.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.autominCheckBox.ForeColor = System.Drawing.Color.DarkBlue
+        Me.autominCheckBox.Location = New System.Drawing.Point(273, 155)
+        Me.autominCheckBox.Name = "autominCheckBox"
+        Me.autominCheckBox.Size = New System.Drawing.Size(190, 17)
+        Me.autominCheckBox.TabIndex = 8
+        Me.autominCheckBox.Text = "Minimize with mouse clicks"
+        Me.autominCheckBox.UseVisualStyleBackColor = True
         '
         'imgsCheckBox
         '
@@ -166,9 +199,12 @@ Partial Class controller
         Me.Controls.Add(Me.FavritCheckBox)
         Me.Controls.Add(Me.inntervlTextBox)
         Me.Controls.Add(Me.imgsCheckBox)
+        Me.Controls.Add(Me.autominCheckBox)
         Me.Controls.Add(Me.britenessCheckBox)
         Me.Controls.Add(Me.CheckBox2)
         Me.Controls.Add(Me.CheckBox1)
+        Me.Controls.Add(Me.literButton)
+        Me.Controls.Add(Me.DimmerButton)
         Me.Controls.Add(Me.MenuStrip1)
         Me.Enabled = False
         Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -198,4 +234,7 @@ Partial Class controller
     Friend WithEvents inntervlTextBox As System.Windows.Forms.TextBox
     Friend WithEvents FavritCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents FavriteTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents DimmerButton As System.Windows.Forms.Button
+    Friend WithEvents literButton As System.Windows.Forms.Button
+    Friend WithEvents autominCheckBox As System.Windows.Forms.CheckBox
 End Class

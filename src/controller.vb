@@ -1,6 +1,6 @@
 Imports Microsoft.Win32
 
-Public Class controller
+Partial Public Class controller
 
     Public Sub New()
         InitializeComponent()
