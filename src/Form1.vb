@@ -108,6 +108,7 @@ Public Class Form1
         checkfornag()
         getbriteness()
         getimgchoice()
+        checkformin()
     End Sub
     Public Sub plyimgs()
 
@@ -381,7 +382,7 @@ Public Class Form1
         ' Minimize with mouse click
         Dim saveusr As RegistryKey
         Dim theans As String = ""
-        saveusr = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Username", False)
+        saveusr = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Minimize", False)
         If saveusr Is Nothing Then
         Else
             theans = saveusr.GetValue("Answer", 0).ToString()
@@ -426,10 +427,12 @@ Public Class Form1
 
 
             MsgBox("Anti-Glare will terminate in 15 minutes after starting when Anti-Glare is unregistered.")
+            Dim rmnd As New remind
+            rmnd.Show()
             Exit Sub
         Else
 
-            namesd = saveusr.GetValue("theuseris", 0).ToString()
+            namesd = saveusr.GetValue("dkm5kd73vq7", 0).ToString()
             saveusr.Close()
 
             Dim locregfilewfiletxt As String = namesd.ToString() & ".txt"

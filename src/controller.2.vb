@@ -38,6 +38,7 @@ Partial Public Class controller
             autominCheckBox.Enabled = True
         ElseIf Me.autominCheckBox.CheckState = System.Windows.Forms.CheckState.Unchecked Then
             autominCheckBox.Enabled = False
+            Form1.autominCheckBox.CheckState = System.Windows.Forms.CheckState.Unchecked
             autominmizeno()
             Thread.Sleep(4000)
             autominCheckBox.Enabled = True

@@ -91,14 +91,14 @@ Partial Public Class controller
 
     Public Sub Windowsstart()
 
-        'This will start a sub key under the Run subkey.
+        'This will write a value under the Run subkey.
         Dim RegKey As Microsoft.Win32.RegistryKey
         'This will open a certain sub key.
         RegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run\\", True)
         'Me will check if the sub key is indeed existing.
         If RegKey Is Nothing Then
-            'This will create a sub key.
-            RegKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run\\Anti-Glare\\")
+            'This will create the Run sub key.
+            RegKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run\\")
         End If
         'This defines the value names, the kind of value and the registry value. The registry value is the path name of the target file.
         RegKey.SetValue("Anti-Glare", """C:\Program Files\Anti-Glare\anti-glare.exe""/maximized/regrun")
@@ -241,6 +241,7 @@ Partial Public Class controller
     Private Sub Weget(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Enabled = False
+        getfavritimg()
 
 
         If Form1.imgsCheckBox.CheckState = CheckState.Checked Then
