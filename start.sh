@@ -29,5 +29,6 @@ export MONO_PATH="$webkit${MONO_PATH:+:$MONO_PATH}" PATH="$root/stubs/shutdown:$
 if [ -n "$DISPLAY" ]; then
     mono "$exe" "$@"
 else
-    xvfb-run -a -s "-screen 0 1280x800x24" mono "$exe" "$@"
+    # A window manager carries out the overlay's maximize and minimize.
+    xvfb-run -a -s "-screen 0 1280x800x24" bash -c 'openbox & sleep 1; exec mono "$0" "$@"' "$exe" "$@"
 fi

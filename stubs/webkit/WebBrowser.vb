@@ -41,7 +41,7 @@ Namespace Mono.WebKit
         Implements IRemotingTypeInfo
 
         Protected Sub New()
-            MyBase.New(GetType(WebBrowser))
+            MyBase.New(GetType(MarshalByRefObject))
         End Sub
 
         Protected MustOverride Function Answer(name As String, args As Object()) As Object
