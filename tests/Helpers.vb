@@ -78,9 +78,7 @@ Public Module Ui
 
     ' The tests' working folder holds the program's images folder.
     Private Sub Start()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "antiglare-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(folder, ImagesFolder))
-        Directory.SetCurrentDirectory(folder)
+        Directory.SetCurrentDirectory(WorkingFolder())
         Dim ready As New ManualResetEvent(False)
         Dim thread As New Thread(Sub()
                                      marshal = New Control()
@@ -128,15 +126,23 @@ Public Module Ui
         Return [Get](Function() Application.OpenForms.OfType(Of T)().FirstOrDefault())
     End Function
 
-    ' A mouse button pressed and released on the overlay, as the window receives it.
+    ' The Settings window, opened from the overlay's menu.
+    Public Function Settings(overlay As Anti_Glare.Form1) As Anti_Glare.controller
+        Run(Sub() overlay.ShowControlToolStripMenuItem.PerformClick())
+        Return OpenForm(Of Anti_Glare.controller)()
+    End Function
+
+    ' A mouse button or key as the control receives it from the window system (OnMouseDown...).
+    Public Sub Send(target As Control, handler As String, args As EventArgs)
+        GetType(Control).GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {args})
+    End Sub
+
     Public Sub MouseDown(overlay As Form, button As MouseButtons)
-        Dim args As New MouseEventArgs(button, 1, 20, 20, 0)
-        GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(overlay, {args})
+        Send(overlay, "OnMouseDown", New MouseEventArgs(button, 1, 20, 20, 0))
     End Sub
 
     Public Sub MouseUp(overlay As Form, button As MouseButtons)
-        Dim args As New MouseEventArgs(button, 1, 20, 20, 0)
-        GetType(Control).GetMethod("OnMouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(overlay, {args})
+        Send(overlay, "OnMouseUp", New MouseEventArgs(button, 1, 20, 20, 0))
     End Sub
 
 End Module
@@ -186,10 +192,16 @@ Public Module Machine
         End Using
     End Sub
 
-    ' The program run by the driver in a child process with its own HOME and working folder.
-    Public Function Child(scenario As String, Optional proxy As String = Nothing) As (ExitCode As Integer, Output As String)
+    ' A new working folder holding the program's images folder.
+    Public Function WorkingFolder() As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "antiglare-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Path.Combine(folder, ImagesFolder))
+        Return folder
+    End Function
+
+    ' The program run by the driver in a child process with its own HOME and working folder.
+    Public Function Child(scenario As String, Optional proxy As String = Nothing) As (ExitCode As Integer, Output As String)
+        Dim folder As String = WorkingFolder()
         Dim start As New ProcessStartInfo("mono", """" & GetType(Machine).Assembly.Location & """ " & scenario) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .WorkingDirectory = folder}
         start.EnvironmentVariables("HOME") = folder

@@ -8,11 +8,6 @@ Imports Anti_Glare
 ' the overlay is My.Forms.Form1, its menu items are clicked, the Settings window acts on it.
 Public Class JobTests
 
-    Private Shared Function Settings(overlay As Form1) As controller
-        Ui.Run(Sub() overlay.ShowControlToolStripMenuItem.PerformClick())
-        Return Ui.OpenForm(Of controller)()
-    End Function
-
     <Fact>
     Public Sub Job01_Start_restores_saved_settings()
         ClearRegistry()
@@ -152,7 +147,7 @@ Public Class JobTests
     Public Sub Job09a_Settings_Lighter_and_Darker_buttons_change_the_overlay()
         ClearRegistry()
         Dim overlay = Ui.Overlay()
-        Dim window = Settings(overlay)
+        Dim window = Ui.Settings(overlay)
         Ui.Run(Sub() window.DimmerButton.PerformClick())
         Assert.Equal(0.54, Ui.Get(Function() overlay.Opacity), 2)
         Ui.Run(Sub() window.literButton.PerformClick())
@@ -163,7 +158,7 @@ Public Class JobTests
     Public Sub Job09b_Save_current_color()
         ClearRegistry()
         Dim overlay = Ui.Overlay()
-        Dim window = Settings(overlay)
+        Dim window = Ui.Settings(overlay)
         Ui.Run(Sub()
                    overlay.BackColor = Color.FromArgb(255, 1, 2, 3)
                    window.CheckBox1.Checked = True
@@ -176,7 +171,7 @@ Public Class JobTests
     Public Sub Job09c_Save_current_brightness_and_unchecking_resets_it()
         ClearRegistry()
         Dim overlay = Ui.Overlay()
-        Dim window = Settings(overlay)
+        Dim window = Ui.Settings(overlay)
         Ui.Run(Sub()
                    overlay.Opacity = 0.8
                    window.britenessCheckBox.Checked = True
@@ -190,7 +185,7 @@ Public Class JobTests
     Public Sub Job09d_Minimize_with_mouse_clicks()
         ClearRegistry()
         Dim overlay = Ui.Overlay()
-        Dim window = Settings(overlay)
+        Dim window = Ui.Settings(overlay)
         Ui.Run(Sub() window.autominCheckBox.Checked = True)
         Assert.Equal("Yes", Stored("Minimize", "Answer"))
         Assert.True(Ui.Get(Function() overlay.autominCheckBox.Checked))
@@ -202,7 +197,7 @@ Public Class JobTests
     <Fact>
     Public Sub Job09e_Start_with_Windows_writes_and_removes_the_Run_value()
         ClearRegistry()
-        Dim window = Settings(Ui.Overlay())
+        Dim window = Ui.Settings(Ui.Overlay())
         Ui.Run(Sub() window.CheckBox2.Checked = True)
         Assert.Contains("anti-glare.exe", CStr(RunValue()))
         Ui.Run(Sub() window.CheckBox2.Checked = False)
@@ -214,13 +209,13 @@ Public Class JobTests
         ClearRegistry()
         Pictures("a.png", "b.png")
         Dim overlay = Ui.Overlay()
-        Dim window = Settings(overlay)
+        Dim window = Ui.Settings(overlay)
         Ui.Run(Sub() window.imgsCheckBox.Checked = True)
         Assert.Equal("True", Stored("Images", "Display"))
         Assert.True(Ui.Get(Function() overlay.imgsCheckBox.Checked AndAlso overlay.imgsTimer.Enabled AndAlso overlay.BackgroundImage IsNot Nothing))
         Ui.Run(Sub()
                    window.inntervlTextBox.Text = "4"
-                   GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(window.inntervlTextBox, {New KeyEventArgs(Keys.Enter)})
+                   Ui.Send(window.inntervlTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                End Sub)
         Assert.Equal("4", Stored("Image Speed", "Secs"))
         Assert.Equal("4", Ui.Get(Function() overlay.inntervlTextBox.Text))
@@ -233,7 +228,7 @@ Public Class JobTests
         Pictures("one.png")
         Dim picture As String = Path.GetFullPath(Path.Combine(ImagesFolder, "one.png"))
         Dim overlay = Ui.Overlay()
-        Dim window = Settings(overlay)
+        Dim window = Ui.Settings(overlay)
         Dialogs.Answers.Enqueue(picture)
         Ui.Run(Sub() window.FavritCheckBox.Checked = True)
         Assert.Equal(picture, Stored("Images", "Favorite"))
@@ -242,7 +237,7 @@ Public Class JobTests
         Assert.Equal("none", Stored("Images", "Favorite"))
         Assert.Null(Ui.Get(Function() overlay.BackgroundImage))
         Store("Images", "Favorite", picture)
-        window = Settings(Ui.Overlay())
+        window = Ui.Settings(Ui.Overlay())
         Assert.Equal(picture, Ui.Get(Function() window.FavriteTextBox.Text))
     End Sub
 
@@ -254,7 +249,7 @@ Public Class JobTests
         Picture(Path.Combine(mine, "new.png"))
         File.WriteAllText(Path.Combine(mine, "same.png"), "not the one in the folder")
         Dim before As Byte() = File.ReadAllBytes(Path.Combine(ImagesFolder, "same.png"))
-        Dim window = Settings(Ui.Overlay())
+        Dim window = Ui.Settings(Ui.Overlay())
         Dialogs.Answers.Enqueue("""" & Path.Combine(mine, "new.png") & """ """ & Path.Combine(mine, "same.png") & """")
         Ui.Run(Sub() window.CpyImgesToolStripMenuItem.PerformClick())
         Assert.True(File.Exists(Path.Combine(ImagesFolder, "new.png")))
@@ -265,7 +260,7 @@ Public Class JobTests
     <Fact>
     Public Sub Job09i_Exit_asks_and_Yes_closes_the_Settings_window()
         ClearRegistry()
-        Dim window = Settings(Ui.Overlay())
+        Dim window = Ui.Settings(Ui.Overlay())
         Dialogs.Answers.Enqueue(DialogResult.No)
         Ui.Run(Sub() window.ExitToolStripMenuItem.PerformClick())
         Assert.NotNull(Ui.OpenForm(Of controller)())

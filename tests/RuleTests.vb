@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Anti_Glare
 
 ' The rules the jobs rest on, related cases grouped.
@@ -8,8 +7,7 @@ Public Class RuleTests
     Public Sub Delay_box_keeps_typed_digits_and_ignores_Enter_when_empty()
         ClearRegistry()
         Dim overlay = Ui.Overlay()
-        Ui.Run(Sub() overlay.ShowControlToolStripMenuItem.PerformClick())
-        Dim window = Ui.OpenForm(Of controller)()
+        Dim window = Ui.Settings(overlay)
         Dim box As TextBox = window.inntervlTextBox
         Ui.Run(Sub()
                    box.Text = ""
@@ -20,7 +18,7 @@ Public Class RuleTests
                End Sub)
         Assert.Equal("12", Ui.Get(Function() box.Text))
         Ui.Run(Sub() box.Text = "")
-        Ui.Run(Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, {New KeyEventArgs(Keys.Enter)}))
+        Ui.Run(Sub() Ui.Send(box, "OnKeyDown", New KeyEventArgs(Keys.Enter)))
         Assert.False(Ui.Seen("Delay reset"))
         Assert.Equal("7", Ui.Get(Function() overlay.inntervlTextBox.Text))
         Assert.Null(Stored("Image Speed", "Secs"))
