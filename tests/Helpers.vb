@@ -5,42 +5,80 @@ Imports System.Threading
 ' Answers the program's dialogs as a user would, from a timer on the thread that shows them. A
 ' message box is reported by its text and answered with the next queued DialogResult, else OK; a
 ' file dialog gets the next queued String typed as its file name, then Open; a colour dialog OK.
+' A dialog keeps its answer and gets it again on every tick until it has closed.
 Public Module Dialogs
 
     Public ReadOnly Answers As New Queue(Of Object)
     Private report As Action(Of String)
-    Private ReadOnly answered As New HashSet(Of Form)
+    Private opening As Boolean
+    Private ReadOnly ready As New Dictionary(Of Object, Integer)
 
     Public Sub Install(reporter As Action(Of String))
         report = reporter
+        Dim pending As New Dictionary(Of Form, Object)
         Dim watcher As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler watcher.Tick, AddressOf Answer
+        AddHandler watcher.Tick, Sub() Answer(pending)
         watcher.Start()
     End Sub
 
     Private Function Field(owner As Object, name As String) As Object
-        Return owner.GetType().BaseType.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(owner)
+        Dim type As Type = owner.GetType()
+        Do While type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic) Is Nothing
+            type = type.BaseType
+        Loop
+        Return type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(owner)
     End Function
 
-    Private Sub Answer(sender As Object, e As EventArgs)
+    Private Sub Answer(pending As Dictionary(Of Form, Object))
         For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If answered.Contains(box) OrElse Not box.Visible Then Continue For
-            If box.GetType().Name = "MessageBoxForm" Then
-                answered.Add(box)
-                report("message: " & box.Text & ": " & CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)))
-                box.DialogResult = If(Answers.Count > 0 AndAlso TypeOf Answers.Peek() Is DialogResult, CType(Answers.Dequeue(), DialogResult), DialogResult.OK)
-            ElseIf box.GetType().Name = "DialogForm" Then
-                answered.Add(box)
-                Dim dialog As Object = box.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)
-                If TypeOf dialog Is FileDialog Then
-                    CType(Field(dialog, "fileNameComboBox"), ComboBox).Text = CStr(Answers.Dequeue())
-                    CType(Field(dialog, "openSaveButton"), Button).PerformClick()
+            Dim kind As String = box.GetType().Name
+            If Not box.Visible Then pending.Remove(box)
+            If Not box.Visible OrElse (kind <> "MessageBoxForm" AndAlso kind <> "DialogForm") Then Continue For
+            Dim dialog As Object = If(kind = "DialogForm", Field(box, "owner"), Nothing)
+            If Not pending.ContainsKey(box) Then
+                If dialog Is Nothing Then report("message: " & box.Text & ": " & CStr(Field(box, "msgbox_text")))
+                If TypeOf dialog Is FileDialog OrElse (dialog Is Nothing AndAlso Answers.Count > 0 AndAlso TypeOf Answers.Peek() Is DialogResult) Then
+                    pending(box) = Answers.Dequeue()
                 Else
-                    box.DialogResult = DialogResult.OK
+                    pending(box) = DialogResult.OK
                 End If
+            End If
+            If TypeOf dialog Is FileDialog Then
+                Open(dialog, CStr(pending(box)))
+            Else
+                box.DialogResult = CType(pending(box), DialogResult)
             End If
         Next
     End Sub
+
+    ' Types the file name and presses Open once the file list is ready. Mono's list makes
+    ' thumbnails of its pictures on a worker that holds a lock while it waits for this thread:
+    ' Open takes that lock (a press then hangs) and closes the list (a thumbnail made after that
+    ' ends the process). Ready: listed, every picture with its thumbnail, for five ticks in a row;
+    ' the press holds the lock.
+    Private Sub Open(dialog As Object, name As String)
+        Dim list As ListView = Field(dialog, "mwfFileView")
+        Dim thumbnails As Object = Field(list, "thumbCreator")
+        Dim ticks As Integer
+        ready.TryGetValue(dialog, ticks)
+        ready(dialog) = If(thumbnails IsNot Nothing AndAlso list.Items.Cast(Of ListViewItem)().All(AddressOf Thumbnailed), ticks + 1, 0)
+        If opening OrElse ready(dialog) < 5 OrElse Not Monitor.TryEnter(Field(thumbnails, "lockobject")) Then Exit Sub
+        opening = True
+        Try
+            CType(Field(dialog, "fileNameComboBox"), ComboBox).Text = name
+            CType(Field(dialog, "openSaveButton"), Button).PerformClick()
+        Finally
+            opening = False
+            Monitor.Exit(Field(thumbnails, "lockobject"))
+        End Try
+    End Sub
+
+    Private Function Thumbnailed(item As ListViewItem) As Boolean
+        Const Members As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+        Dim entry As Object = item.GetType().GetProperty("FSEntry", Members).GetValue(item)
+        Return entry Is Nothing OrElse Not CBool(entry.GetType().GetMethod("IsImageFile", Members).Invoke(entry, Nothing)) OrElse
+            entry.GetType().GetProperty("Image", Members).GetValue(entry) IsNot Nothing
+    End Function
 
 End Module
 
@@ -54,13 +92,19 @@ Public Module Ui
     Public Sub Run(action As Action)
         If marshal Is Nothing Then Start()
         Dim failure As Exception = Nothing
-        marshal.Invoke(New MethodInvoker(Sub()
-                                             Try
-                                                 action()
-                                             Catch ex As Exception
-                                                 failure = ex
-                                             End Try
-                                         End Sub))
+        Dim running As IAsyncResult = marshal.BeginInvoke(New MethodInvoker(Sub()
+                                                                              Try
+                                                                                  action()
+                                                                              Catch ex As Exception
+                                                                                  failure = ex
+                                                                              End Try
+                                                                          End Sub))
+        ' A step that doesn't end (a dialog nobody answers) fails its test; the tests after it
+        ' get a new thread.
+        If Not running.AsyncWaitHandle.WaitOne(60000) Then
+            marshal = Nothing
+            Throw New TimeoutException("The program's thread did not finish the step within 60 s: a dialog is left open.")
+        End If
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -76,9 +120,7 @@ Public Module Ui
         End SyncLock
     End Sub
 
-    ' The tests' working folder holds the program's images folder.
     Private Sub Start()
-        Directory.SetCurrentDirectory(WorkingFolder())
         Dim ready As New ManualResetEvent(False)
         Dim thread As New Thread(Sub()
                                      marshal = New Control()
@@ -117,10 +159,17 @@ Public Module Ui
         End SyncLock
     End Function
 
-    ' Lets the window manager carry out what the program asked of it.
-    Public Sub Settle()
-        Thread.Sleep(700)
-    End Sub
+    ' Reads a value until it is the expected one, for what the window manager or a timer does in
+    ' its own time; after 10 s, the last value read.
+    Public Function Eventually(Of T)(read As Func(Of T), expected As T) As T
+        Dim waited As Stopwatch = Stopwatch.StartNew()
+        Dim value As T = [Get](read)
+        Do Until Equals(value, expected) OrElse waited.ElapsedMilliseconds > 10000
+            Thread.Sleep(100)
+            value = [Get](read)
+        Loop
+        Return value
+    End Function
 
     Public Function OpenForm(Of T As Form)() As T
         Return [Get](Function() Application.OpenForms.OfType(Of T)().FirstOrDefault())
@@ -151,6 +200,11 @@ End Module
 Public Module Machine
 
     Public Const ImagesFolder As String = "C:\Program Files\Anti-Glare\Images\"
+
+    ' The tests work in a working folder of their own, holding the program's images folder.
+    Sub New()
+        Directory.SetCurrentDirectory(WorkingFolder())
+    End Sub
 
     Public Sub ClearRegistry()
         Registry.CurrentUser.DeleteSubKeyTree("SOFTWARE\Anti-Glare", False)

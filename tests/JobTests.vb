@@ -22,7 +22,7 @@ Public Class JobTests
         Assert.True(Ui.Get(Function() overlay.autominCheckBox.Checked))
         Assert.True(Ui.Get(Function() overlay.imgsCheckBox.Checked AndAlso overlay.imgsTimer.Enabled))
         Assert.Equal("3", Ui.Get(Function() overlay.inntervlTextBox.Text))
-        Assert.Equal("True None Maximized", Ui.Get(Function() overlay.TopMost & " " & overlay.FormBorderStyle.ToString() & " " & overlay.WindowState.ToString()))
+        Assert.Equal("True None Maximized", Ui.Eventually(Function() overlay.TopMost & " " & overlay.FormBorderStyle.ToString() & " " & overlay.WindowState.ToString(), "True None Maximized"))
     End Sub
 
     <Fact>
@@ -78,17 +78,14 @@ Public Class JobTests
         ClearRegistry()
         Dim overlay = Ui.Overlay()
         Ui.Run(Sub() overlay.mnimizMenuItem.PerformClick())
-        Ui.Settle()
-        Assert.Equal(FormWindowState.Minimized, Ui.Get(Function() overlay.WindowState))
+        Assert.Equal(FormWindowState.Minimized, Ui.Eventually(Function() overlay.WindowState, FormWindowState.Minimized))
         Ui.Run(Sub() Ui.MouseUp(overlay, MouseButtons.Left))
-        Ui.Settle()
-        Assert.Equal(FormWindowState.Maximized, Ui.Get(Function() overlay.WindowState))
+        Assert.Equal(FormWindowState.Maximized, Ui.Eventually(Function() overlay.WindowState, FormWindowState.Maximized))
         Ui.Run(Sub()
                    overlay.autominCheckBox.Checked = True
                    Ui.MouseDown(overlay, MouseButtons.Left)
                End Sub)
-        Ui.Settle()
-        Assert.Equal(FormWindowState.Minimized, Ui.Get(Function() overlay.WindowState))
+        Assert.Equal(FormWindowState.Minimized, Ui.Eventually(Function() overlay.WindowState, FormWindowState.Minimized))
     End Sub
 
     <Fact>
@@ -377,10 +374,8 @@ Public Class JobTests
                    reminder.Show()
                    reminder.txtTime.Text = "2"
                End Sub)
-        Thread.Sleep(1300)
-        Assert.Equal("1", Ui.Get(Function() reminder.txtTime.Text))
-        Thread.Sleep(1300)
-        Assert.True(Ui.Get(Function() reminder.IsDisposed))
+        Assert.Equal("1", Ui.Eventually(Function() reminder.txtTime.Text, "1"))
+        Assert.True(Ui.Eventually(Function() reminder.IsDisposed, True))
     End Sub
 
     <Fact>

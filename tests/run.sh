@@ -19,11 +19,16 @@ sleep 1
 export HOME="$work/home" http_proxy="http://127.0.0.1:$port" MONO_BROWSER_ENGINE=webkit
 export PATH="$root/stubs/shutdown:$PATH"
 
+# The tests start once openbox has taken the display (it runs the --startup command then), in the
+# runner's own application domain (unloading one under Mono aborts the forms' thread, and the
+# forms' finalizers then end the runner); a run that doesn't end within 20 minutes fails.
 status=0
-xvfb-run -a -s "-screen 0 1280x800x24" bash -c "openbox & sleep 1; exec mono \"\$0\" \"\$@\"" "$runner/xunit.console.exe" "$out/AntiGlare.Tests.exe" \
-    -noshadow -parallel none -xml "$work/results.xml" "$@" || status=$?
+timeout -k 10 1200 xvfb-run -a -s "-screen 0 1280x800x24" bash -c 'openbox --startup "touch $0.wm" & for i in $(seq 100); do [ -e "$0.wm" ] && break; sleep 0.1; done; exec mono "$@"' \
+    "$work/openbox" "$runner/xunit.console.exe" "$out/AntiGlare.Tests.exe" -noshadow -noappdomain -parallel none -xml "$work/results.xml" "$@" || status=$?
 python3 - "$work/results.xml" <<'PY'
-import sys, xml.etree.ElementTree as ET
+import os, sys, xml.etree.ElementTree as ET
+if not os.path.exists(sys.argv[1]):
+    sys.exit("tests: the run did not finish")
 a = ET.parse(sys.argv[1]).getroot().find("assembly")
 print(f"tests: {a.get('passed')} passed, {int(a.get('failed')) + int(a.get('errors', 0))} failed")
 PY
