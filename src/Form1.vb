@@ -44,6 +44,8 @@ Public Class Form1
         If ragtherNotefied Is Nothing Then
             Dim notfy As New notefy
             notfy.Show()
+        Else
+            ragtherNotefied.Close()
         End If
 
 
@@ -552,16 +554,26 @@ ErrorHands:
             imgsTimer.Stop()
             imgsTimer.Enabled = False
         ElseIf numImgs = 1 Then
-            Dim img2 = Image.FromFile(fileEntries(0).ToString())
-            Me.BackgroundImage = img2
+            ' A file that isn't a picture leaves the background as it is.
+            Try
+                Dim img2 = Image.FromFile(fileEntries(0).ToString())
+                If Me.BackgroundImage IsNot Nothing Then Me.BackgroundImage.Dispose()
+                Me.BackgroundImage = img2
+            Catch ex As OutOfMemoryException
+            End Try
             imgsTimer.Stop()
             imgsTimer.Enabled = False
 
         ElseIf imgTime.Text.ToString() = inntervlTextBox.Text.ToString() Then
 
             Dim scenice As Integer = CInt(CntimgsTextBox.Text)
-            Dim img2 = Image.FromFile(fileEntries(scenice).ToString())
-            Me.BackgroundImage = img2
+            If scenice >= fileEntries.Length Then scenice = 0
+            Try
+                Dim img2 = Image.FromFile(fileEntries(scenice).ToString())
+                If Me.BackgroundImage IsNot Nothing Then Me.BackgroundImage.Dispose()
+                Me.BackgroundImage = img2
+            Catch ex As OutOfMemoryException
+            End Try
 
             If scenice < fileEntries.Length Then
                 scenice = scenice + 1

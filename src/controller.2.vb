@@ -29,18 +29,18 @@ Partial Public Class controller
         End If
     End Sub
 
-    Private Sub autominCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles autominCheckBox.CheckedChanged
+    Private Async Sub autominCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles autominCheckBox.CheckedChanged
         If Me.autominCheckBox.CheckState = System.Windows.Forms.CheckState.Checked Then
             autominCheckBox.Enabled = False
             Form1.autominCheckBox.CheckState = System.Windows.Forms.CheckState.Checked
             autominmizeyes()
-            Thread.Sleep(4000)
+            Await Tasks.Task.Delay(4000)
             autominCheckBox.Enabled = True
         ElseIf Me.autominCheckBox.CheckState = System.Windows.Forms.CheckState.Unchecked Then
             autominCheckBox.Enabled = False
             Form1.autominCheckBox.CheckState = System.Windows.Forms.CheckState.Unchecked
             autominmizeno()
-            Thread.Sleep(4000)
+            Await Tasks.Task.Delay(4000)
             autominCheckBox.Enabled = True
         Else
             'something went wrong

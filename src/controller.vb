@@ -72,17 +72,17 @@ Partial Public Class controller
         Me.Close()
     End Sub
 
-    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
+    Private Async Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
         If CheckBox2.CheckState = CheckState.Checked Then
             CheckBox2.Enabled = False
             Call Windowsstart()
-            Threading.Thread.Sleep(4000)
+            Await Threading.Tasks.Task.Delay(4000)
             CheckBox2.Enabled = True
 
         ElseIf CheckBox2.CheckState = CheckState.Unchecked Then
             CheckBox2.Enabled = False
             Call nowindowstart()
-            Threading.Thread.Sleep(4000)
+            Await Threading.Tasks.Task.Delay(4000)
             CheckBox2.Enabled = True
         Else
 
@@ -162,19 +162,19 @@ Partial Public Class controller
         'Closing the Subkey.
         key.Close()
     End Sub
-    Private Sub britenessCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles britenessCheckBox.CheckedChanged
+    Private Async Sub britenessCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles britenessCheckBox.CheckedChanged
         If britenessCheckBox.CheckState = CheckState.Checked Then
             britenessCheckBox.Enabled = False
             Call savbriteness()
 
-            Threading.Thread.Sleep(4000)
+            Await Threading.Tasks.Task.Delay(4000)
             britenessCheckBox.Enabled = True
 
         ElseIf britenessCheckBox.CheckState = CheckState.Unchecked Then
             britenessCheckBox.Enabled = False
 
             Call delbritenesskey()
-            Threading.Thread.Sleep(4000)
+            Await Threading.Tasks.Task.Delay(4000)
             britenessCheckBox.Enabled = True
 
 
@@ -254,7 +254,7 @@ Partial Public Class controller
         Me.Enabled = True
 
     End Sub
-    Private Sub MultipleCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imgsCheckBox.CheckedChanged
+    Private Async Sub MultipleCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imgsCheckBox.CheckedChanged
         ' Lets Weget set imgsCheckBox without side effects. Any other code that changes this
         ' checkbox while the form is disabled is ignored too.
         If Me.Enabled = False Then Exit Sub
@@ -263,6 +263,8 @@ Partial Public Class controller
             imgsCheckBox.Enabled = False
             Form1.imgsCheckBox.CheckState = CheckState.Checked
             Call savimgchoice()
+            ' Waits on this thread: the rotation starts after it, and "Use one image" must not
+            ' turn the rotation off in between.
             Threading.Thread.Sleep(2000)
             imgsCheckBox.Enabled = True
 
@@ -281,10 +283,14 @@ Partial Public Class controller
             ' With no files, the timer is already started and no background image is set.
             If intNums = 0 Then Exit Sub
 
-            ' Image.FromFile keeps the file open until the image is disposed.
-            Dim imgg As Image = Image.FromFile(strFileInMyDir(0).ToString)
-
-            Form1.BackgroundImage() = imgg
+            ' Image.FromFile keeps the file open until the image is disposed. A first file that
+            ' isn't a picture leaves the background as it is; the rotation goes on.
+            Try
+                Dim imgg As Image = Image.FromFile(strFileInMyDir(0).ToString)
+                If Form1.BackgroundImage IsNot Nothing Then Form1.BackgroundImage.Dispose()
+                Form1.BackgroundImage() = imgg
+            Catch ex As OutOfMemoryException
+            End Try
             If intNums > 1 Then Form1.imgsTimer.Enabled = True
 
 
@@ -296,10 +302,11 @@ Partial Public Class controller
             Form1.imgsTimer.Enabled = False
             ' The background is cleared only when no single image is chosen, so a picked image
             ' survives turning rotation off.
+            If Me.FavriteTextBox.Text = "" AndAlso Form1.BackgroundImage IsNot Nothing Then Form1.BackgroundImage.Dispose()
             If Me.FavriteTextBox.Text = "" Then Form1.BackgroundImage() = Nothing
             Call savimgchoice()
 
-            Threading.Thread.Sleep(2000)
+            Await Threading.Tasks.Task.Delay(2000)
             imgsCheckBox.Enabled = True
         End If
 
@@ -376,11 +383,12 @@ Partial Public Class controller
 
 
     Private Sub KeyDown_Event(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles inntervlTextBox.KeyDown
-        ' KeyCode 13 is Keys.Enter. Empty text is ignored. Form1 receives the delay before it is
-        ' saved.
+        ' KeyCode 13 is Keys.Enter. Empty text is ignored. Form1 receives the delay, and counts
+        ' it from 0, before it is saved.
         If e.KeyCode = 13 And inntervlTextBox.Text <> "" Then
             inntervlTextBox.Enabled = False
             Form1.inntervlTextBox.Text = Me.inntervlTextBox.Text.ToString
+            Form1.imgTime.Text = "0"
             MsgBox("Delay reset to " & Me.inntervlTextBox.Text.ToString & " seconds.")
             Call savimgplaybckspeed()
             inntervlTextBox.Enabled = True
@@ -501,10 +509,12 @@ Partial Public Class controller
             ' FromFile throws when the path is missing or not an image. Favorite is written before
             ' this, so the path is stored even then.
             Dim imgg As Image = Image.FromFile(neww)
+            If Form1.BackgroundImage IsNot Nothing Then Form1.BackgroundImage.Dispose()
             Form1.BackgroundImage() = imgg
         End If
         If FavritCheckBox.CheckState = CheckState.Unchecked Then
             Key.SetValue("Favorite", "none".ToString)
+            If Form1.BackgroundImage IsNot Nothing Then Form1.BackgroundImage.Dispose()
             Form1.BackgroundImage() = Nothing
         End If
         Key.Close()

@@ -11,6 +11,8 @@ Partial Public Class notefy
                 newReg = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\\Anti-Glare\\Notify")
                 newReg.Close() '//Close registry 
                 MsgBox("This warning message is disabled.", MsgBoxStyle.Information) '//Make a message box
+            Else
+                OpenReg.Close()
             End If
         End If
     End Sub

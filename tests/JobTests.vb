@@ -210,12 +210,21 @@ Public Class JobTests
         Ui.Run(Sub() window.imgsCheckBox.Checked = True)
         Assert.Equal("True", Stored("Images", "Display"))
         Assert.True(Ui.Get(Function() overlay.imgsCheckBox.Checked AndAlso overlay.imgsTimer.Enabled AndAlso overlay.BackgroundImage IsNot Nothing))
+        ' Five seconds counted: the new delay of 4 counts from 0 and the next picture comes.
         Ui.Run(Sub()
+                   overlay.imgTime.Text = "5"
                    window.inntervlTextBox.Text = "4"
                    Ui.Send(window.inntervlTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                End Sub)
         Assert.Equal("4", Stored("Image Speed", "Secs"))
         Assert.Equal("4", Ui.Get(Function() overlay.inntervlTextBox.Text))
+        Assert.Equal("1", Ui.Eventually(Function() overlay.CntimgsTextBox.Text, "1"))
+        ' A first file that isn't a picture: the rotation starts all the same.
+        Pictures()
+        File.WriteAllText(Path.Combine(ImagesFolder, "desktop.ini"), "[.ShellClassInfo]")
+        Ui.Run(Sub() window.imgsCheckBox.Checked = False)
+        Ui.Run(Sub() window.imgsCheckBox.Checked = True)
+        Assert.True(Ui.Get(Function() overlay.imgsTimer.Enabled AndAlso overlay.BackgroundImage Is Nothing))
         Ui.Run(Sub() overlay.imgsTimer.Stop())
     End Sub
 
@@ -280,6 +289,27 @@ Public Class JobTests
         Assert.Equal("1", Ui.Get(Function() overlay.CntimgsTextBox.Text))
         Assert.Equal("0", Ui.Get(Function() overlay.imgTime.Text))
         Assert.True(Ui.Get(Function() overlay.imgsTimer.Enabled AndAlso overlay.BackgroundImage IsNot Nothing))
+        ' A folder that lost the next picture.
+        Pictures("a.png", "b.png")
+        Ui.Run(Sub()
+                   overlay.imgsTimer.Stop()
+                   overlay.CntimgsTextBox.Text = "2"
+                   overlay.imgTime.Text = "2"
+               End Sub)
+        Assert.Equal("1", Ui.Get(Function() overlay.CntimgsTextBox.Text))
+        ' Files that aren't pictures are passed over.
+        Pictures()
+        File.WriteAllText(Path.Combine(ImagesFolder, "desktop.ini"), "[.ShellClassInfo]")
+        File.WriteAllText(Path.Combine(ImagesFolder, "Thumbs.db"), "")
+        Ui.Run(Sub() overlay.imgTime.Text = "2")
+        Assert.Equal("0", Ui.Get(Function() overlay.CntimgsTextBox.Text))
+        File.Delete(Path.Combine(ImagesFolder, "Thumbs.db"))
+        Ui.Run(Sub()
+                   overlay.imgsTimer.Start()
+                   overlay.imgTime.Text = "3"
+               End Sub)
+        Assert.False(Ui.Get(Function() overlay.imgsTimer.Enabled))
+        Ui.Run(Sub() overlay.imgsTimer.Start())
         Pictures("only.png")
         Ui.Run(Sub() overlay.imgTime.Text = "1")
         Assert.False(Ui.Get(Function() overlay.imgsTimer.Enabled))
