@@ -24,8 +24,8 @@ Partial Class controller
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(controller))
         Me.ColorDialog1 = New System.Windows.Forms.ColorDialog()
-        Me.DimmerButton = New System.Windows.Forms.Button()
-        Me.literButton = New System.Windows.Forms.Button()
+        Me.LighterButton = New System.Windows.Forms.Button()
+        Me.DarkerButton = New System.Windows.Forms.Button()
         Me.CheckBox1 = New System.Windows.Forms.CheckBox()
         Me.CheckBox2 = New System.Windows.Forms.CheckBox()
         Me.britenessCheckBox = New System.Windows.Forms.CheckBox()
@@ -46,23 +46,23 @@ Partial Class controller
         '
         Me.ColorDialog1.SolidColorOnly = True
         '
-        'DimmerButton
+        'LighterButton
         '
-        Me.DimmerButton.Location = New System.Drawing.Point(273, 70)
-        Me.DimmerButton.Name = "DimmerButton"
-        Me.DimmerButton.Size = New System.Drawing.Size(72, 23)
-        Me.DimmerButton.TabIndex = 2
-        Me.DimmerButton.Text = "Lighter"
-        Me.DimmerButton.UseVisualStyleBackColor = True
+        Me.LighterButton.Location = New System.Drawing.Point(273, 70)
+        Me.LighterButton.Name = "LighterButton"
+        Me.LighterButton.Size = New System.Drawing.Size(72, 23)
+        Me.LighterButton.TabIndex = 2
+        Me.LighterButton.Text = "Lighter"
+        Me.LighterButton.UseVisualStyleBackColor = True
         '
-        'literButton
+        'DarkerButton
         '
-        Me.literButton.Location = New System.Drawing.Point(362, 70)
-        Me.literButton.Name = "literButton"
-        Me.literButton.Size = New System.Drawing.Size(72, 23)
-        Me.literButton.TabIndex = 3
-        Me.literButton.Text = "Darker"
-        Me.literButton.UseVisualStyleBackColor = True
+        Me.DarkerButton.Location = New System.Drawing.Point(362, 70)
+        Me.DarkerButton.Name = "DarkerButton"
+        Me.DarkerButton.Size = New System.Drawing.Size(72, 23)
+        Me.DarkerButton.TabIndex = 3
+        Me.DarkerButton.Text = "Darker"
+        Me.DarkerButton.UseVisualStyleBackColor = True
         '
         'CheckBox1
         '
@@ -203,8 +203,8 @@ Partial Class controller
         Me.Controls.Add(Me.britenessCheckBox)
         Me.Controls.Add(Me.CheckBox2)
         Me.Controls.Add(Me.CheckBox1)
-        Me.Controls.Add(Me.literButton)
-        Me.Controls.Add(Me.DimmerButton)
+        Me.Controls.Add(Me.DarkerButton)
+        Me.Controls.Add(Me.LighterButton)
         Me.Controls.Add(Me.MenuStrip1)
         Me.Enabled = False
         Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -234,7 +234,7 @@ Partial Class controller
     Friend WithEvents inntervlTextBox As System.Windows.Forms.TextBox
     Friend WithEvents FavritCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents FavriteTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents DimmerButton As System.Windows.Forms.Button
-    Friend WithEvents literButton As System.Windows.Forms.Button
+    Friend WithEvents LighterButton As System.Windows.Forms.Button
+    Friend WithEvents DarkerButton As System.Windows.Forms.Button
     Friend WithEvents autominCheckBox As System.Windows.Forms.CheckBox
 End Class

@@ -4,7 +4,7 @@ Imports System.Threading
 
 Partial Public Class controller
 
-    Private Sub DimmerButton_Click(sender As Object, e As EventArgs) Handles DimmerButton.Click
+    Private Sub LighterButton_Click(sender As Object, e As EventArgs) Handles LighterButton.Click
         Dim newvalue As Integer
         newvalue = 0
         If Form1.Opacity = 0 Then
@@ -17,7 +17,7 @@ Partial Public Class controller
 
     End Sub
 
-    Private Sub literButton_Click(sender As Object, e As EventArgs) Handles literButton.Click
+    Private Sub DarkerButton_Click(sender As Object, e As EventArgs) Handles DarkerButton.Click
         Dim newvalue As Integer
         newvalue = 0
         If Form1.Opacity = 100 Then

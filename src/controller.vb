@@ -9,7 +9,7 @@ Partial Public Class controller
     ''' <summary>
     ''' Each call scales opacity by 0.9, e.g. 0.8 becomes 0.72.
     ''' </summary>
-    Private Sub MouseWheel(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LightenOverlay(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim x As Integer = 0
         If Form1.Opacity <> 10 Then
             Form1.Opacity = Form1.Opacity * 0.9
@@ -21,7 +21,7 @@ Partial Public Class controller
     ''' <summary>
     ''' Each call adds 0.1, e.g. 0.6 becomes 0.7. Form.Opacity clamps values above 1.0.
     ''' </summary>
-    Private Sub MouseeWheel(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DarkenOverlay(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim x As Integer = 0
         If Form1.Opacity <> 100 Then
             Form1.Opacity = Form1.Opacity + 0.1
@@ -34,7 +34,7 @@ Partial Public Class controller
     ''' <summary>
     ''' Only checking saves. Unchecking leaves the stored colour as it is.
     ''' </summary>
-    Private Sub CheckBox1_CheckedChanged1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
         If CheckBox1.CheckState = CheckState.Checked Then
             Call savcolor()
             Form1.WindowState = FormWindowState.Minimized
@@ -173,7 +173,7 @@ Partial Public Class controller
         ElseIf britenessCheckBox.CheckState = CheckState.Unchecked Then
             britenessCheckBox.Enabled = False
 
-            Call delbritenesskey()
+            Call resetbriteness()
             Await Threading.Tasks.Task.Delay(4000)
             britenessCheckBox.Enabled = True
 
@@ -189,9 +189,9 @@ Partial Public Class controller
     ''' </summary>
     Sub savbriteness()
         'This will store it into a variable belonging to registry data type
-        Dim AVG As Double
+        Dim savedOpacity As Double
         'Me will get the normal data string.
-        AVG = CType(Form1.Opacity, Double)
+        savedOpacity = CType(Form1.Opacity, Double)
         'This will declare the value and the path where the values are stored.
         Dim key As RegistryKey
         key = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Brightness", True)
@@ -204,7 +204,7 @@ Partial Public Class controller
 
         End If
         'This will set the value.
-        key.SetValue("Opcty", AVG.ToString)
+        key.SetValue("Opcty", savedOpacity.ToString)
 
 
         'Closing the Subkey.
@@ -217,14 +217,14 @@ Partial Public Class controller
     ''' Unchecking resets Opcty to "0.6" instead of deleting it. If the key was never created,
     ''' nothing is written.
     ''' </summary>
-    Sub delbritenesskey()
+    Sub resetbriteness()
         Dim Key As RegistryKey
-        Dim AVG = "0.6"
+        Dim defaultOpacity = "0.6"
         Key = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Brightness", True)
         If Key Is Nothing Then ' if key not existed then
 
         Else
-            Key.SetValue("Opcty", AVG.ToString)
+            Key.SetValue("Opcty", defaultOpacity.ToString)
 
             Key.Close()
 
@@ -235,10 +235,10 @@ Partial Public Class controller
 
     ''' <summary>
     ''' Runs while the form is disabled, so mirroring Form1's rotation state into imgsCheckBox hits
-    ''' the guard in MultipleCheckBox_CheckedChanged. It then neither re-saves nor shows a message
+    ''' the guard in imgsCheckBox_CheckedChanged. It then neither re-saves nor shows a message
     ''' box on open. Keep Me.Enabled = False ahead of any checkbox change here.
     ''' </summary>
-    Private Sub Weget(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub controller_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Enabled = False
         getfavritimg()
@@ -254,8 +254,8 @@ Partial Public Class controller
         Me.Enabled = True
 
     End Sub
-    Private Async Sub MultipleCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imgsCheckBox.CheckedChanged
-        ' Lets Weget set imgsCheckBox without side effects. Any other code that changes this
+    Private Async Sub imgsCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imgsCheckBox.CheckedChanged
+        ' Lets controller_Load set imgsCheckBox without side effects. Any other code that changes this
         ' checkbox while the form is disabled is ignored too.
         If Me.Enabled = False Then Exit Sub
         If imgsCheckBox.CheckState = CheckState.Checked Then
@@ -382,7 +382,7 @@ Partial Public Class controller
     End Sub
 
 
-    Private Sub KeyDown_Event(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles inntervlTextBox.KeyDown
+    Private Sub inntervlTextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles inntervlTextBox.KeyDown
         ' KeyCode 13 is Keys.Enter. Empty text is ignored. Form1 receives the delay, and counts
         ' it from 0, before it is saved.
         If e.KeyCode = 13 And inntervlTextBox.Text <> "" Then

@@ -145,9 +145,9 @@ Public Class JobTests
         ClearRegistry()
         Dim overlay = Ui.Overlay()
         Dim window = Ui.Settings(overlay)
-        Ui.Run(Sub() window.DimmerButton.PerformClick())
+        Ui.Run(Sub() window.LighterButton.PerformClick())
         Assert.Equal(0.54, Ui.Get(Function() overlay.Opacity), 2)
-        Ui.Run(Sub() window.literButton.PerformClick())
+        Ui.Run(Sub() window.DarkerButton.PerformClick())
         Assert.Equal(0.64, Ui.Get(Function() overlay.Opacity), 2)
     End Sub
 
