@@ -26,12 +26,12 @@ Partial Class Form1
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ColorToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.drkermouseMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.hlpmowseMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DarkerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OrderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.UnlockToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.LightermouseMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.mnimizMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.LighterToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MinimizeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ShowControlToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ColorDialog1 = New System.Windows.Forms.ColorDialog()
@@ -57,7 +57,7 @@ Partial Class Form1
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ColorToolStripMenuItem, Me.drkermouseMenuItem, Me.hlpmowseMenuItem, Me.LightermouseMenuItem, Me.mnimizMenuItem, Me.ShowControlToolStripMenuItem, Me.ExitToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ColorToolStripMenuItem, Me.DarkerToolStripMenuItem, Me.HelpToolStripMenuItem, Me.LighterToolStripMenuItem, Me.MinimizeToolStripMenuItem, Me.ShowControlToolStripMenuItem, Me.ExitToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(152, 158)
         '
@@ -67,19 +67,19 @@ Partial Class Form1
         Me.ColorToolStripMenuItem.Size = New System.Drawing.Size(151, 22)
         Me.ColorToolStripMenuItem.Text = "Color"
         '
-        'drkermouseMenuItem
+        'DarkerToolStripMenuItem
         '
-        Me.drkermouseMenuItem.Name = "drkermouseMenuItem"
-        Me.drkermouseMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.D), System.Windows.Forms.Keys)
-        Me.drkermouseMenuItem.Size = New System.Drawing.Size(151, 22)
-        Me.drkermouseMenuItem.Text = "Darker"
+        Me.DarkerToolStripMenuItem.Name = "DarkerToolStripMenuItem"
+        Me.DarkerToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.D), System.Windows.Forms.Keys)
+        Me.DarkerToolStripMenuItem.Size = New System.Drawing.Size(151, 22)
+        Me.DarkerToolStripMenuItem.Text = "Darker"
         '
-        'hlpmowseMenuItem
+        'HelpToolStripMenuItem
         '
-        Me.hlpmowseMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OrderToolStripMenuItem, Me.UnlockToolStripMenuItem})
-        Me.hlpmowseMenuItem.Name = "hlpmowseMenuItem"
-        Me.hlpmowseMenuItem.Size = New System.Drawing.Size(151, 22)
-        Me.hlpmowseMenuItem.Text = "Help"
+        Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OrderToolStripMenuItem, Me.UnlockToolStripMenuItem})
+        Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
+        Me.HelpToolStripMenuItem.Size = New System.Drawing.Size(151, 22)
+        Me.HelpToolStripMenuItem.Text = "Help"
         '
         'OrderToolStripMenuItem
         '
@@ -93,18 +93,18 @@ Partial Class Form1
         Me.UnlockToolStripMenuItem.Size = New System.Drawing.Size(111, 22)
         Me.UnlockToolStripMenuItem.Text = "Unlock"
         '
-        'LightermouseMenuItem
+        'LighterToolStripMenuItem
         '
-        Me.LightermouseMenuItem.Name = "LightermouseMenuItem"
-        Me.LightermouseMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.L), System.Windows.Forms.Keys)
-        Me.LightermouseMenuItem.Size = New System.Drawing.Size(151, 22)
-        Me.LightermouseMenuItem.Text = "Lighter"
+        Me.LighterToolStripMenuItem.Name = "LighterToolStripMenuItem"
+        Me.LighterToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.L), System.Windows.Forms.Keys)
+        Me.LighterToolStripMenuItem.Size = New System.Drawing.Size(151, 22)
+        Me.LighterToolStripMenuItem.Text = "Lighter"
         '
-        'mnimizMenuItem
+        'MinimizeToolStripMenuItem
         '
-        Me.mnimizMenuItem.Name = "mnimizMenuItem"
-        Me.mnimizMenuItem.Size = New System.Drawing.Size(151, 22)
-        Me.mnimizMenuItem.Text = "Minimize"
+        Me.MinimizeToolStripMenuItem.Name = "MinimizeToolStripMenuItem"
+        Me.MinimizeToolStripMenuItem.Size = New System.Drawing.Size(151, 22)
+        Me.MinimizeToolStripMenuItem.Text = "Minimize"
         '
         'ShowControlToolStripMenuItem
         '
@@ -321,14 +321,14 @@ Partial Class Form1
     End Sub
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents ColorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents drkermouseMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents LightermouseMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DarkerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LighterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ShowControlToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
     Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
-    Friend WithEvents mnimizMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents hlpmowseMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MinimizeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OrderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents UnlockToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Timer1 As System.Windows.Forms.Timer

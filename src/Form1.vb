@@ -194,7 +194,7 @@ Public Class Form1
         Me.BackColor = System.Drawing.Color.FromArgb(A, R, G, B)
     End Sub
 
-    Private Sub LightermouseMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LightermouseMenuItem.Click
+    Private Sub LighterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LighterToolStripMenuItem.Click
         Dim strt As Integer = 0
 
         If Not Me.Opacity = 0 Then
@@ -202,7 +202,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub drkermouseMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles drkermouseMenuItem.Click
+    Private Sub DarkerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DarkerToolStripMenuItem.Click
         Dim strt As Integer = 0
         If Not Opacity = 100 Then
             Opacity = Opacity + 0.1
@@ -277,7 +277,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub mnimizMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnimizMenuItem.Click
+    Private Sub MinimizeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MinimizeToolStripMenuItem.Click
         WindowState = FormWindowState.Minimized
     End Sub
 
@@ -290,7 +290,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub hlpmowseMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles hlpmowseMenuItem.Click
+    Private Sub HelpToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem.Click
         Dim ghelp As New zhelp
         ghelp.Show()
         Me.WindowState = FormWindowState.Minimized
