@@ -39,13 +39,13 @@ Public Class Form1
 
 
     Public Sub checkfornag()
-        Dim ragtherNotefied As RegistryKey
-        ragtherNotefied = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Notify", False)
-        If ragtherNotefied Is Nothing Then
+        Dim notifyKey As RegistryKey
+        notifyKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Notify", False)
+        If notifyKey Is Nothing Then
             Dim notfy As New notefy
             notfy.Show()
         Else
-            ragtherNotefied.Close()
+            notifyKey.Close()
         End If
 
 
@@ -116,46 +116,46 @@ Public Class Form1
 
     End Sub
     Public Sub getimgchoice()
-        Dim setlstdate As RegistryKey
-        setlstdate = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Images", True)
-        If setlstdate Is Nothing Then
+        Dim key As RegistryKey
+        key = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Images", True)
+        If key Is Nothing Then
             Exit Sub
 
         End If
 
-        Dim lsusedgor As String = setlstdate.GetValue("Display", 0).ToString()
+        Dim display As String = key.GetValue("Display", 0).ToString()
 
-        If lsusedgor.ToString() = "True".ToString() Then
+        If display.ToString() = "True".ToString() Then
             imgsCheckBox.CheckState = CheckState.Checked
             getimgspeed()
             imgsTimer.Enabled = True
             imgsTimer.Start()
         End If
-        setlstdate.Close()
+        key.Close()
     End Sub
     Public Sub getimgspeed()
-        Dim setlstdate As RegistryKey
-        setlstdate = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Image Speed", True)
-        If setlstdate Is Nothing Then
+        Dim key As RegistryKey
+        key = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Image Speed", True)
+        If key Is Nothing Then
             Exit Sub
         End If
 
-        Dim lsusedgor As String = setlstdate.GetValue("Secs", 0).ToString()
+        Dim secs As String = key.GetValue("Secs", 0).ToString()
         If imgsCheckBox.CheckState = CheckState.Checked Then
-            inntervlTextBox.Text = lsusedgor.ToString()
+            inntervlTextBox.Text = secs.ToString()
         End If
-        setlstdate.Close()
+        key.Close()
     End Sub
     Public Sub getbriteness()
-        Dim setlstdate As RegistryKey
-        setlstdate = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Brightness", True)
-        If setlstdate Is Nothing Then
+        Dim key As RegistryKey
+        key = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Brightness", True)
+        If key Is Nothing Then
             Exit Sub
         End If
 
-        Dim lsusedgor As String = setlstdate.GetValue("Opcty", 0).ToString()
-        Opacity = CDbl(lsusedgor)
-        setlstdate.Close()
+        Dim savedOpacity As String = key.GetValue("Opcty", 0).ToString()
+        Opacity = CDbl(savedOpacity)
+        key.Close()
     End Sub
     Public Sub Test()
         WindowState = FormWindowState.Minimized
@@ -176,20 +176,20 @@ Public Class Form1
         Next
     End Sub
     Public Sub getbakcolr()
-        Dim setlstdate As RegistryKey
-        setlstdate = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Desktop", True)
-        If setlstdate Is Nothing Then
+        Dim key As RegistryKey
+        key = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Desktop", True)
+        If key Is Nothing Then
             Exit Sub
         End If
         Dim A As String = "255"
         Dim R As String = "0"
         Dim G As String = "0"
         Dim B As String = "0"
-        A = setlstdate.GetValue("Color A", 0).ToString()
-        R = setlstdate.GetValue("Color R", 0).ToString()
-        G = setlstdate.GetValue("Color G", 0).ToString()
-        B = setlstdate.GetValue("Color B", B).ToString()
-        setlstdate.Close()
+        A = key.GetValue("Color A", 0).ToString()
+        R = key.GetValue("Color R", 0).ToString()
+        G = key.GetValue("Color G", 0).ToString()
+        B = key.GetValue("Color B", B).ToString()
+        key.Close()
         Me.BackColor = Color.FromArgb(A, R, G, B)
         Me.BackColor = System.Drawing.Color.FromArgb(A, R, G, B)
     End Sub
@@ -382,13 +382,13 @@ Public Class Form1
     End Sub
     Public Sub checkformin()
         ' Minimize with mouse click
-        Dim saveusr As RegistryKey
+        Dim key As RegistryKey
         Dim theans As String = ""
-        saveusr = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Minimize", False)
-        If saveusr Is Nothing Then
+        key = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Minimize", False)
+        If key Is Nothing Then
         Else
-            theans = saveusr.GetValue("Answer", 0).ToString()
-            saveusr.Close()
+            theans = key.GetValue("Answer", 0).ToString()
+            key.Close()
             If theans = "" Then
                 Exit Sub
             ElseIf theans = "0" Then
@@ -509,8 +509,8 @@ ErrorHands:
             Exit Sub
         End If
 
-        Dim theErrors As String = "http://www.vendor.example/anti-glare.html"
-        Shell("C:\Program Files\Internet Explorer\iexplore.exe " & theErrors, vbNormalFocus)
+        Dim orderPage As String = "http://www.vendor.example/anti-glare.html"
+        Shell("C:\Program Files\Internet Explorer\iexplore.exe " & orderPage, vbNormalFocus)
 
     End Sub
 
@@ -566,23 +566,23 @@ ErrorHands:
 
         ElseIf imgTime.Text.ToString() = inntervlTextBox.Text.ToString() Then
 
-            Dim scenice As Integer = CInt(CntimgsTextBox.Text)
-            If scenice >= fileEntries.Length Then scenice = 0
+            Dim imgIndex As Integer = CInt(CntimgsTextBox.Text)
+            If imgIndex >= fileEntries.Length Then imgIndex = 0
             Try
-                Dim img2 = Image.FromFile(fileEntries(scenice).ToString())
+                Dim img2 = Image.FromFile(fileEntries(imgIndex).ToString())
                 If Me.BackgroundImage IsNot Nothing Then Me.BackgroundImage.Dispose()
                 Me.BackgroundImage = img2
             Catch ex As OutOfMemoryException
             End Try
 
-            If scenice < fileEntries.Length Then
-                scenice = scenice + 1
-                If scenice = fileEntries.Length Then
+            If imgIndex < fileEntries.Length Then
+                imgIndex = imgIndex + 1
+                If imgIndex = fileEntries.Length Then
                     CntimgsTextBox.Text = "0".ToString()
                     imgTime.Text = "0".ToString()
                     Exit Sub
                 Else
-                    CntimgsTextBox.Text = scenice.ToString()
+                    CntimgsTextBox.Text = imgIndex.ToString()
                     imgTime.Text = "0".ToString()
                 End If
 
