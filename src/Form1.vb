@@ -125,7 +125,7 @@ Public Class Form1
 
         Dim display As String = key.GetValue("Display", 0).ToString()
 
-        If display.ToString() = "True".ToString() Then
+        If display.ToString() = "True" Then
             imgsCheckBox.CheckState = CheckState.Checked
             getimgspeed()
             imgsTimer.Enabled = True
@@ -191,19 +191,15 @@ Public Class Form1
         B = key.GetValue("Color B", B).ToString()
         key.Close()
         Me.BackColor = Color.FromArgb(A, R, G, B)
-        Me.BackColor = System.Drawing.Color.FromArgb(A, R, G, B)
     End Sub
 
     Private Sub LighterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LighterToolStripMenuItem.Click
-        Dim strt As Integer = 0
-
         If Not Me.Opacity = 0 Then
             Opacity = Opacity * 0.9
         End If
     End Sub
 
     Private Sub DarkerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DarkerToolStripMenuItem.Click
-        Dim strt As Integer = 0
         If Not Opacity = 100 Then
             Opacity = Opacity + 0.1
         End If
@@ -224,7 +220,7 @@ Public Class Form1
         For Each frms In Application.OpenForms
             Dim theFrm As Boolean = frms.ToString().Contains("thecontrol")
 
-            If theFrm.ToString() Then
+            If theFrm Then
                 Exit Sub
             End If
 
@@ -393,7 +389,7 @@ Public Class Form1
                 Exit Sub
             ElseIf theans = "0" Then
                 Exit Sub
-            ElseIf theans = "Yes".ToString() Then
+            ElseIf theans = "Yes" Then
                 autominCheckBox.CheckState = CheckState.Checked
 
             End If
@@ -538,9 +534,6 @@ ErrorHands:
     End Sub
 
     Private Sub imgTime_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imgTime.TextChanged
-        Dim tmr As String = imgTime.Text
-        Dim ichb As Integer = CInt(tmr)
-
         Dim folderPath As String = "C:\Program Files\Anti-Glare\Images\"
 
         Dim fileEntries As Array = IO.Directory.GetFiles(folderPath)
@@ -578,12 +571,12 @@ ErrorHands:
             If imgIndex < fileEntries.Length Then
                 imgIndex = imgIndex + 1
                 If imgIndex = fileEntries.Length Then
-                    CntimgsTextBox.Text = "0".ToString()
-                    imgTime.Text = "0".ToString()
+                    CntimgsTextBox.Text = "0"
+                    imgTime.Text = "0"
                     Exit Sub
                 Else
                     CntimgsTextBox.Text = imgIndex.ToString()
-                    imgTime.Text = "0".ToString()
+                    imgTime.Text = "0"
                 End If
 
             End If

@@ -5,8 +5,6 @@ Imports System.Threading
 Partial Public Class controller
 
     Private Sub LighterButton_Click(sender As Object, e As EventArgs) Handles LighterButton.Click
-        Dim newvalue As Integer
-        newvalue = 0
         If Form1.Opacity = 0 Then
             Exit Sub
         Else
@@ -18,8 +16,6 @@ Partial Public Class controller
     End Sub
 
     Private Sub DarkerButton_Click(sender As Object, e As EventArgs) Handles DarkerButton.Click
-        Dim newvalue As Integer
-        newvalue = 0
         If Form1.Opacity = 100 Then
             Exit Sub
         Else

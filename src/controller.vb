@@ -10,7 +10,6 @@ Partial Public Class controller
     ''' Each call scales opacity by 0.9, e.g. 0.8 becomes 0.72.
     ''' </summary>
     Private Sub LightenOverlay(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim x As Integer = 0
         If Form1.Opacity <> 10 Then
             Form1.Opacity = Form1.Opacity * 0.9
         End If
@@ -22,7 +21,6 @@ Partial Public Class controller
     ''' Each call adds 0.1, e.g. 0.6 becomes 0.7. Form.Opacity clamps values above 1.0.
     ''' </summary>
     Private Sub DarkenOverlay(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim x As Integer = 0
         If Form1.Opacity <> 100 Then
             Form1.Opacity = Form1.Opacity + 0.1
         End If
@@ -191,7 +189,7 @@ Partial Public Class controller
         'This will store it into a variable belonging to registry data type
         Dim savedOpacity As Double
         'Me will get the normal data string.
-        savedOpacity = CType(Form1.Opacity, Double)
+        savedOpacity = Form1.Opacity
         'This will declare the value and the path where the values are stored.
         Dim key As RegistryKey
         key = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Anti-Glare\\Brightness", True)
@@ -296,7 +294,7 @@ Partial Public Class controller
 
         ElseIf imgsCheckBox.CheckState = CheckState.Unchecked Then
             inntervlTextBox.Visible = False
-            inntervlTextBox.Text = "5".ToString
+            inntervlTextBox.Text = "5"
             Form1.imgsCheckBox.CheckState = CheckState.Unchecked
             Form1.imgsTimer.Stop()
             Form1.imgsTimer.Enabled = False
@@ -322,14 +320,14 @@ Partial Public Class controller
         If Key Is Nothing Then Key = Registry.CurrentUser.CreateSubKey("SOFTWARE\\Anti-Glare\\Images")
 
         If imgsCheckBox.CheckState = CheckState.Checked Then
-            Key.SetValue("Display", "True".ToString)
+            Key.SetValue("Display", "True")
             MsgBox("Image(s) will be shown.", MsgBoxStyle.Information)
 
         End If
 
 
         If imgsCheckBox.CheckState = CheckState.Unchecked Then
-            Key.SetValue("Display", "False".ToString)
+            Key.SetValue("Display", "False")
             MsgBox(" Multiple images will be not shown.", MsgBoxStyle.Information)
 
         End If
@@ -383,9 +381,8 @@ Partial Public Class controller
 
 
     Private Sub inntervlTextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles inntervlTextBox.KeyDown
-        ' KeyCode 13 is Keys.Enter. Empty text is ignored. Form1 receives the delay, and counts
-        ' it from 0, before it is saved.
-        If e.KeyCode = 13 And inntervlTextBox.Text <> "" Then
+        ' Empty text is ignored. Form1 receives the delay, and counts it from 0, before it is saved.
+        If e.KeyCode = Keys.Enter And inntervlTextBox.Text <> "" Then
             inntervlTextBox.Enabled = False
             Form1.inntervlTextBox.Text = Me.inntervlTextBox.Text.ToString
             Form1.imgTime.Text = "0"
@@ -398,7 +395,7 @@ Partial Public Class controller
 
     Private Sub inntervlTextBox_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles inntervlTextBox.MouseUp
         ' Clears the "secs" placeholder on click.
-        If inntervlTextBox.Text = "secs".ToString Then
+        If inntervlTextBox.Text = "secs" Then
             inntervlTextBox.Text = ""
         End If
     End Sub
@@ -513,7 +510,7 @@ Partial Public Class controller
             Form1.BackgroundImage() = imgg
         End If
         If FavritCheckBox.CheckState = CheckState.Unchecked Then
-            Key.SetValue("Favorite", "none".ToString)
+            Key.SetValue("Favorite", "none")
             If Form1.BackgroundImage IsNot Nothing Then Form1.BackgroundImage.Dispose()
             Form1.BackgroundImage() = Nothing
         End If
