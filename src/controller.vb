@@ -93,7 +93,7 @@ Partial Public Class controller
         Dim RegKey As Microsoft.Win32.RegistryKey
         'This will open a certain sub key.
         RegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run\\", True)
-        'Me will check if the sub key is indeed existing.
+        'This will check if the sub key is indeed existing.
         If RegKey Is Nothing Then
             'This will create the Run sub key.
             RegKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run\\")
@@ -188,7 +188,7 @@ Partial Public Class controller
     Sub savbriteness()
         'This will store it into a variable belonging to registry data type
         Dim savedOpacity As Double
-        'Me will get the normal data string.
+        'This will get the current opacity.
         savedOpacity = Form1.Opacity
         'This will declare the value and the path where the values are stored.
         Dim key As RegistryKey
